@@ -3,7 +3,7 @@ Imports System.Drawing.Imaging
 Public Class Form1
     Public iChipMax As Integer = 4
     Public imgTemp(iChipMax) As Image
-    Dim imgTrans As New Bitmap("chip\\chip0.png")
+    Dim imgTrans As New Bitmap("chip/chip0.png")
     Public fMapScale As Single = 2
     Const CHIP_SIZE As Integer = 16
     Public Const CHIPDATMAX_X As Integer = 16
@@ -26,8 +26,8 @@ Public Class Form1
     Public iFillMode As Integer = 1
     Public iLayerMode As Integer
     Public iScaleMode As Integer
-    Public sCurrentFile As String = "map\\default.txt"
-    Public sCurrentChipDir As String = "chip\\chip"
+    Public sCurrentFile As String = "map/default.txt"
+    Public sCurrentChipDir As String = "chip/chip"
     Public iChipID As Integer
     Public iChipDat(iChipMax, CHIPDATMAX_X, CHIPDATMAX_Y) As Integer
     Public iChipDatBuff(iRetryBuffMax, CHIPDATMAX_X, CHIPDATMAX_Y) As Integer
@@ -694,7 +694,7 @@ Public Class Form1
     ''' booleans are written as True or False, which Boolean.Parse reads back.
     ''' </summary>
     Private Sub Saveキャラデータ()
-        Dim sw As New System.IO.StreamWriter("chara\\キャラのデータ.txt", False, System.Text.Encoding.GetEncoding("UTF-8"))
+        Dim sw As New System.IO.StreamWriter("chara/キャラのデータ.txt", False, System.Text.Encoding.GetEncoding("UTF-8"))
         'fix (x,y)
         sw.Write(最大キャラ数 & vbCrLf)
         For v1 = 0 To 最大キャラ数 - 1
@@ -733,20 +733,20 @@ Public Class Form1
     Private Sub Saveキャラデータ用JSソースファイル()
         Dim sSrcTmp1 As String
 
-        Dim sr As New System.IO.StreamReader("chara\\src\\header.txt", System.Text.Encoding.GetEncoding("UTF-8"))
+        Dim sr As New System.IO.StreamReader("chara/src/header.txt", System.Text.Encoding.GetEncoding("UTF-8"))
         sSrcTmp1 = sr.ReadLine
         Do While Not sr.EndOfStream
             sSrcTmp1 &= sr.ReadLine & vbCrLf
         Loop
         sr.Close()
         Dim sSrcTmp2 As String
-        sr = New System.IO.StreamReader("chara\\src\\footer.txt", System.Text.Encoding.GetEncoding("UTF-8"))
+        sr = New System.IO.StreamReader("chara/src/footer.txt", System.Text.Encoding.GetEncoding("UTF-8"))
         sSrcTmp2 = sr.ReadLine
         Do While Not sr.EndOfStream
             sSrcTmp2 &= sr.ReadLine & vbCrLf
         Loop
         sr.Close()
-        Dim sw As New System.IO.StreamWriter("chara\\src\\loadCharaST.js", False, System.Text.Encoding.GetEncoding("UTF-8"))
+        Dim sw As New System.IO.StreamWriter("chara/src/loadCharaST.js", False, System.Text.Encoding.GetEncoding("UTF-8"))
         sw.Write(sSrcTmp1 & vbCrLf)
         sw.Write(vbTab & "switch(ID){" & vbCrLf)
         Dim sTab2 As String = vbTab & vbTab
@@ -841,7 +841,7 @@ Public Class Form1
         Dim ofd = New OpenFileDialog()
         ofd.FileName = "default.txt"
         ofd.InitialDirectory = Environment.CurrentDirectory
-        ofd.InitialDirectory &= "\map\"
+        ofd.InitialDirectory &= "/map/"
         ofd.Filter = "テキストファイル(*.txt)|*.txt|すべてのファイル(*.*)|*.*"
         ofd.FilterIndex = 1
         ofd.Title = "マップファイルを開く"
@@ -855,7 +855,7 @@ Public Class Form1
             iChipID = Integer.Parse(sTemp)
             ' The chip directory always goes back to the default prefix. Only iChipID comes from
             ' the file.
-            sCurrentChipDir = "chip\\chip"
+            sCurrentChipDir = "chip/chip"
             sTemp = sr.ReadLine
             iMapDatX = Integer.Parse(sTemp)
             sTemp = sr.ReadLine
@@ -927,7 +927,7 @@ Public Class Form1
         Dim sTemp As String
         Dim sr As System.IO.StreamReader
 
-        sr = New System.IO.StreamReader("chara\\キャラのデータ.txt", System.Text.Encoding.GetEncoding("UTF-8"))
+        sr = New System.IO.StreamReader("chara/キャラのデータ.txt", System.Text.Encoding.GetEncoding("UTF-8"))
 
         sTemp = sr.ReadLine()
         最大キャラ数 = Integer.Parse(sTemp)
@@ -940,9 +940,9 @@ Public Class Form1
             sTemp = sr.ReadLine()
             キャラ画像ステータス(v1).GDI_ID = Integer.Parse(sTemp)
             sTemp = sr.ReadLine()
-            If (System.IO.File.Exists("chara\\" & sTemp) = True) Then
+            If (System.IO.File.Exists("chara/" & sTemp) = True) Then
                 キャラ画像ステータス(v1).Path = sTemp
-                キャラ画像ステータス(v1).画像 = Image.FromFile("chara\\" & sTemp)
+                キャラ画像ステータス(v1).画像 = Image.FromFile("chara/" & sTemp)
                 bFileExist = True
             Else
                 bFileExist = False
@@ -1005,7 +1005,7 @@ Public Class Form1
         sr.Close()
 
         'フォルダ上にあるが未登録のキャラデータを追加する
-        Dim dir As System.IO.DirectoryInfo = New System.IO.DirectoryInfo("chara\\")
+        Dim dir As System.IO.DirectoryInfo = New System.IO.DirectoryInfo("chara/")
         Dim files() As System.IO.FileInfo =
             dir.GetFiles("*.png", System.IO.SearchOption.AllDirectories)
 
@@ -1036,7 +1036,7 @@ Public Class Form1
 
                     If enableFile = False Then
                         キャラ画像ステータス(v1).Path = tmpFile.Name
-                        キャラ画像ステータス(v1).画像 = Image.FromFile("chara\\" & tmpFile.Name)
+                        キャラ画像ステータス(v1).画像 = Image.FromFile("chara/" & tmpFile.Name)
                         キャラ画像ステータス(v1).サイズ.X = 32
                         キャラ画像ステータス(v1).サイズ.Y = 32
                         Exit For
@@ -1206,7 +1206,7 @@ Public Class Form1
         Dim sfd = New SaveFileDialog()
         sfd.FileName = sCurrentFile
         sfd.InitialDirectory = Environment.CurrentDirectory
-        sfd.InitialDirectory &= "\map\"
+        sfd.InitialDirectory &= "/map/"
         sfd.Filter = "テキストファイル(*.txt)|*.txt|すべてのファイル(*.*)|*.*"
         sfd.FilterIndex = 1
         sfd.Title = "マップファイルを保存"
