@@ -736,14 +736,14 @@ Public Class Form1
         Dim sr As New System.IO.StreamReader("chara/src/header.txt", System.Text.Encoding.GetEncoding("UTF-8"))
         sSrcTmp1 = sr.ReadLine
         Do While Not sr.EndOfStream
-            sSrcTmp1 &= sr.ReadLine & vbCrLf
+            sSrcTmp1 &= vbCrLf & sr.ReadLine
         Loop
         sr.Close()
         Dim sSrcTmp2 As String
         sr = New System.IO.StreamReader("chara/src/footer.txt", System.Text.Encoding.GetEncoding("UTF-8"))
         sSrcTmp2 = sr.ReadLine
         Do While Not sr.EndOfStream
-            sSrcTmp2 &= sr.ReadLine & vbCrLf
+            sSrcTmp2 &= vbCrLf & sr.ReadLine
         Loop
         sr.Close()
         Dim sw As New System.IO.StreamWriter("chara/src/loadCharaST.js", False, System.Text.Encoding.GetEncoding("UTF-8"))
