@@ -216,6 +216,7 @@ Public Class formChipEdit
         ' shown as 5.
         Dim val As Integer = rdb0_1.Checked * 1.0 + rdb1_1.Checked * 2.0 + rdb2_1.Checked * 4.0 + rdb3_1.Checked * 8.0 + rdb4_1.Checked * 16.0 + rdb5_1.Checked * 32.0 + rdb6_1.Checked * 64.0 + rdb7_1.Checked * 128.0
         txtChipDat.Text = -val
+        fixChipDat()
     End Sub
 
     Private Sub txtChipDat_LostFocus(sender As Object, e As EventArgs) Handles txtChipDat.LostFocus
