@@ -1161,18 +1161,15 @@ Public Class Form1
                 bakマップキャラID(v1, v2) = iマップキャラID(v1, v2)
             Next
         Next
-        Dim bakX2 As Integer
-        bakX2 = iMapDatX
+        Dim newX As Integer
         sTemp = InputBox("マップサイズ　X軸を入力してください", "マップサイズ", iMapDatX, 0, 0)
         If sTemp = "" Then Exit Sub
-        iMapDatX = Integer.Parse(sTemp)
+        newX = Integer.Parse(sTemp)
+        ' The map repaints while the second prompt is open, so the width changes only after it,
+        ' together with the arrays. Cancelling it leaves the map untouched.
         sTemp = InputBox("マップサイズ　Y軸を入力してください", "マップサイズ", iMapDatY, 0, 0)
-        ' Cancelling the second prompt restores the width that was already changed, leaving the
-        ' map untouched.
-        If sTemp = "" Then
-            iMapDatX = bakX2
-            Exit Sub
-        End If
+        If sTemp = "" Then Exit Sub
+        iMapDatX = newX
         iMapDatY = Integer.Parse(sTemp)
 
         ' This empties the undo buffers too, so no earlier state can be restored after a resize.
