@@ -1345,8 +1345,9 @@ Public Class Form1
             Dim NumY As Integer = 0
 
             ' Fills the new size by repeating the old map. Example: a 4 wide map tiled to 8 gives
-            ' columns 0,1,2,3,0,1,2,3.
+            ' columns 0,1,2,3,0,1,2,3. Every row starts again from column 0.
             For y = 0 To iMapDatY - 1
+                NumX = 0
                 For x = 0 To iMapDatX - 1
                     iMatDat(x, y).X = bakMatDat(NumX, NumY).X
                     iMatDat(x, y).Y = bakMatDat(NumX, NumY).Y
