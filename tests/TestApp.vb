@@ -17,9 +17,9 @@ Module TestApp
             Sub()
                 AddHandler Application.ThreadException, Sub(s, e) failure = If(failure, e.Exception)
                 Dim f As Form1 = Nothing
+                Dim work = Path.Combine(Path.GetTempPath(), "mapmaker02-" & Guid.NewGuid().ToString("N"))
                 Try
                     Dim shipped = AppDomain.CurrentDomain.BaseDirectory
-                    Dim work = Path.Combine(Path.GetTempPath(), "mapmaker02-" & Guid.NewGuid().ToString("N"))
                     For Each folder In {"chip", "chara", "map"}
                         Dim from = Path.Combine(shipped, folder)
                         For Each src In Directory.GetFiles(from, "*", SearchOption.AllDirectories)
@@ -44,6 +44,8 @@ Module TestApp
                     failure = If(failure, ex)
                 Finally
                     If f IsNot Nothing Then f.Dispose()
+                    Environment.CurrentDirectory = Path.GetTempPath()
+                    Directory.Delete(work, True)
                 End Try
             End Sub)
         ui.SetApartmentState(Threading.ApartmentState.STA)
