@@ -7,6 +7,8 @@ Public Class MainWindowJobTests
     Public Sub Start_LoadsChipSetsEmptyMapAndCharactersWithUnlistedPngs()
         RunApp(Sub(f)
                    Assert.Equal("Ready.", f.statusLabel.Text)
+                   Dim buttons = {f.btnFillMode0, f.btnFillMode1, f.btnFillMode2, f.btnFillMode3, f.btnLayerMode0, f.btnLayerMode1, f.btnLayerMode2, f.btnLayerMode3}
+                   Assert.All(buttons, Sub(b) Assert.IsType(Of Bitmap)(b.Image))
                    Assert.All(f.imgTemp.Take(4), Sub(img) Assert.Equal(256, img.Width))
                    Assert.Equal(1, f.fBaseScale)
                    Assert.Equal({32, 32}, {f.iMapDatX, f.iMapDatY})
