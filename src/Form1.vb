@@ -860,7 +860,8 @@ Public Class Form1
             iMapDatX = Integer.Parse(sTemp)
             sTemp = sr.ReadLine
             iMapDatY = Integer.Parse(sTemp)
-            ' Sizes the arrays before any cell is read. This also clears the undo history.
+            ' Sizes the arrays before any cell is read. This also clears the undo history, and the
+            ' map as read becomes its first snapshot below.
             Call fixBuffSize()
             sSplitWaru = ","
             For v2 = 0 To iMapDatY - 1
@@ -892,6 +893,7 @@ Public Class Form1
                 Next v1
             Next v2
             sr.Close()
+            write_iMatDatBuff()
             picMapWindow.Invalidate()
             statusLabel.Text = "ファイル読み込みが完了しました。"
         End If
@@ -1172,7 +1174,8 @@ Public Class Form1
         iMapDatX = newX
         iMapDatY = Integer.Parse(sTemp)
 
-        ' This empties the undo buffers too, so no earlier state can be restored after a resize.
+        ' This empties the undo buffers too. The resized map is stored as the first snapshot below,
+        ' so undo goes back to it but to no state before the resize.
         Call fixBuffSize()
         For v2 = 0 To Math.Min(bakY, iMapDatY) - 1
             For v1 = 0 To Math.Min(bakX, iMapDatX) - 1
@@ -1184,6 +1187,7 @@ Public Class Form1
                 iマップキャラID(v1, v2) = bakマップキャラID(v1, v2)
             Next
         Next
+        write_iMatDatBuff()
         picMapWindow.Invalidate()
     End Sub
 

@@ -144,6 +144,12 @@ Public Class MainWindowJobTests
                    Assert.Equal(9, f.iEvID(2, 1))
                    Assert.EndsWith("small.txt", f.sCurrentFile)
                    f.picMapWindow.Refresh()
+                   ' One stroke and one undo give back the map as it was opened.
+                   Click(f.picChipWindow, Cell(1, 0))
+                   Click(f.picMapWindow, Cell(0, 0))
+                   f.元に戻すToolStripMenuItem.PerformClick()
+                   Assert.Equal(Point.Empty, f.iMatDat(0, 0))
+                   Assert.Equal(9, f.iEvID(2, 1))
                End Sub,
                Sub() File.WriteAllLines("map/small.txt", lines))
     End Sub
@@ -194,6 +200,12 @@ Public Class MainWindowJobTests
                    Assert.Equal(New Point(2, 3), f.iMatDat(1, 1))
                    Assert.Equal({4, 0}, {f.iEvID(31, 1), f.iEvID(39, 1)})
                    f.picMapWindow.Refresh()
+                   ' One stroke and one undo give back the map as it was resized.
+                   Click(f.picChipWindow, Cell(1, 0))
+                   Click(f.picMapWindow, Cell(5, 5))
+                   f.元に戻すToolStripMenuItem.PerformClick()
+                   Assert.Equal({New Point(2, 3), Point.Empty}, {f.iMatDat(1, 1), f.iMatDat(5, 5)})
+                   Assert.Equal(4, f.iEvID(31, 1))
                End Sub)
     End Sub
 
