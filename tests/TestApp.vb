@@ -10,9 +10,12 @@ Module TestApp
     ''' <summary>
     ''' Copies the data folders into a new working folder, lets prepare change them, then shows
     ''' Form1 and runs body on a thread of its own. A failure there, painting included, fails the test.
+    ''' The thread has 1 MB of stack, as the program's main thread has on Windows. Under Mono, running
+    ''' out of it ends the thread silently, so a body that does not finish fails the test too.
     ''' </summary>
     Public Sub RunApp(body As Action(Of Form1), Optional prepare As Action = Nothing)
         Dim failure As Exception = Nothing
+        Dim finished As Boolean
         Dim ui As New Threading.Thread(
             Sub()
                 AddHandler Application.ThreadException, Sub(s, e) failure = If(failure, e.Exception)
@@ -40,6 +43,7 @@ Module TestApp
                     Application.DoEvents()
                     body(f)
                     Application.DoEvents()
+                    finished = True
                 Catch ex As Exception
                     failure = If(failure, ex)
                 Finally
@@ -47,10 +51,11 @@ Module TestApp
                     Environment.CurrentDirectory = Path.GetTempPath()
                     Directory.Delete(work, True)
                 End Try
-            End Sub)
+            End Sub, 1024 * 1024)
         ui.SetApartmentState(Threading.ApartmentState.STA)
         ui.Start()
         ui.Join()
+        If failure Is Nothing And Not finished Then failure = New Exception("The program's thread stopped before the test ended.")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
