@@ -234,8 +234,9 @@ Public Class Form1
         Dim varFont = New Font("MS UI Gothic", 10 * fMapScale)
         For v1 = 0 To iMapDatY - 1
             For v2 = 0 To iMapDatX - 1
-                If (iマップキャラID(v2, v1) <> 0) Then
-                    ' Map character IDs are 1-based, and 0 means no character.
+                ' Map character IDs are 1-based, and 0 means no character. An ID past the character
+                ' list, as in a map saved before a character's image was removed, is not drawn.
+                If (iマップキャラID(v2, v1) <> 0) And (iマップキャラID(v2, v1) <= 最大キャラ数) Then
                     varListIndex = iマップキャラID(v2, v1) - 1
                     x = v2 * dw - picMapWinScroll_H.Value
                     y = v1 * dh - picMapWinScroll_V.Value
@@ -466,38 +467,51 @@ Public Class Form1
                         iMatDat_U(iTmpX, iTmpY).Y = chip.Y + iLoopY
                     Case 2
                         ' Every cell of the block receives the same ID. Text that is not an
-                        ' integer makes Integer.Parse throw.
-                        iEvID(iTmpX, iTmpY) = Integer.Parse(txtEvID.Text)
+                        ' integer leaves the cell unchanged.
+                        Dim iEv As Integer
+                        If Integer.TryParse(txtEvID.Text, iEv) Then iEvID(iTmpX, iTmpY) = iEv
                     Case 3
                         ' In character mode the palette shows four slots per row with slot 0 left
                         ' empty, so ID 0 clears the cell and ID n refers to character n-1.
                         ' Example: palette cell (0,1) gives ID 4, which is character index 3.
-                        iマップキャラID(iTmpX, iTmpY) = (chip.X Mod 4) + (chip.Y * 4)
+                        ' A cell past the last character holds none and writes nothing.
+                        If (chip.X Mod 4) + (chip.Y * 4) <= 最大キャラ数 Then
+                            iマップキャラID(iTmpX, iTmpY) = (chip.X Mod 4) + (chip.Y * 4)
+                        End If
                 End Select
             Next
         Next
     End Sub
 
     ''' <summary>
-    ''' Recursive four-way flood fill on the ground layer only, whatever the layer mode. It stops at
-    ''' cells that differ from prevCol. The check against col stops endless recursion when both
-    ''' colours are the same. Recursion depth can reach the number of cells in the region.
+    ''' Four-way flood fill on the ground layer only, whatever the layer mode. It stops at cells
+    ''' that differ from prevCol. The check against col stops an endless fill when both colours
+    ''' are the same. The cells still to visit wait on a stack of their own instead of the call
+    ''' stack, so a large region cannot overflow it.
     ''' </summary>
     Private Sub picMapWin_Fill(x As Integer, y As Integer, col As Point, prevCol As Point)
-        If x < 0 Or y < 0 Or x >= iMapDatX Or y >= iMapDatY Then
-            Exit Sub
-        End If
-        If iMatDat(x, y) <> prevCol Then
-            Exit Sub
-        End If
-        If iMatDat(x, y) = col Then
-            Exit Sub
-        End If
-        iMatDat(x, y) = col
-        picMapWin_Fill(x, y + 1, col, prevCol)
-        picMapWin_Fill(x - 1, y, col, prevCol)
-        picMapWin_Fill(x, y - 1, col, prevCol)
-        picMapWin_Fill(x + 1, y, col, prevCol)
+        Dim stack As New Stack(Of Point)
+        stack.Push(New Point(x, y))
+        Do While stack.Count > 0
+            Dim cell As Point = stack.Pop()
+            x = cell.X
+            y = cell.Y
+            If x < 0 Or y < 0 Or x >= iMapDatX Or y >= iMapDatY Then
+                Continue Do
+            End If
+            If iMatDat(x, y) <> prevCol Then
+                Continue Do
+            End If
+            If iMatDat(x, y) = col Then
+                Continue Do
+            End If
+            iMatDat(x, y) = col
+            ' Pushed in reverse, so the cells are visited in the order of the former recursion.
+            stack.Push(New Point(x + 1, y))
+            stack.Push(New Point(x, y - 1))
+            stack.Push(New Point(x - 1, y))
+            stack.Push(New Point(x, y + 1))
+        Loop
     End Sub
 
     Private Sub picMapWinScroll_V_Scroll(sender As Object, e As ScrollEventArgs) Handles picMapWinScroll_V.Scroll
@@ -539,7 +553,7 @@ Public Class Form1
     Private Sub btnFillMode3_Click(sender As Object, e As EventArgs) Handles btnFillMode3.Click
         iFillMode = 3
         lblFillMode.Left = btnFillMode3.Left
-        MsgBox("この機能は開発中のもので、あまり大きいマップで実行すると落ちるからヨロシク！" & vbCrLf & "もし使う場合、念のためデータを保存してください。")
+        MsgBox("この機能は開発中のものだからヨロシク！" & vbCrLf & "もし使う場合、念のためデータを保存してください。")
     End Sub
 
     Private Sub btnLayerMode0_Click(sender As Object, e As EventArgs) Handles btnLayerMode0.Click
@@ -1168,11 +1182,12 @@ Public Class Form1
         If sTemp = "" Then Exit Sub
         newX = Integer.Parse(sTemp)
         ' The map repaints while the second prompt is open, so the width changes only after it,
-        ' together with the arrays. Cancelling it leaves the map untouched.
+        ' together with the arrays. Cancelling it, or a height that is no number, leaves the map
+        ' untouched.
         sTemp = InputBox("マップサイズ　Y軸を入力してください", "マップサイズ", iMapDatY, 0, 0)
         If sTemp = "" Then Exit Sub
-        iMapDatX = newX
         iMapDatY = Integer.Parse(sTemp)
+        iMapDatX = newX
 
         ' This empties the undo buffers too. The resized map is stored as the first snapshot below,
         ' so undo goes back to it but to no state before the resize.

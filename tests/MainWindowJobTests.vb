@@ -64,6 +64,12 @@ Public Class MainWindowJobTests
                    Assert.Equal(t2, f.iMatDat(31, 31))
                    Assert.Equal(t2, f.iMatDat(0, 0))
                    Assert.Equal(t1, f.iMatDat(2, 2))
+                   ' A region of 90000 cells, far deeper than a call stack holds.
+                   Answer(Reply("300"), Reply("300"))
+                   f.マップサイズ変更ToolStripMenuItem.PerformClick()
+                   Click(f.picChipWindow, Cell(1, 0))
+                   Click(f.picMapWindow, Cell(33, 0))
+                   Assert.Equal(t1, f.iMatDat(299, 299))
                End Sub)
     End Sub
 
@@ -81,9 +87,18 @@ Public Class MainWindowJobTests
                    Click(f.picMapWindow, Cell(5, 5))
                    f.picMapWindow.Refresh()
                    Assert.Equal(7, f.iEvID(5, 5))
+                   ' Text that is no number leaves the cell as it was.
+                   f.txtEvID.Text = ""
+                   Click(f.picMapWindow, Cell(5, 5))
+                   Assert.Equal(7, f.iEvID(5, 5))
                    f.btnLayerMode3.PerformClick()
                    f.picChipWindow.Refresh()
                    Click(f.picChipWindow, Cell(2, 0))
+                   Click(f.picMapWindow, Cell(6, 6))
+                   f.picMapWindow.Refresh()
+                   Assert.Equal(2, f.iマップキャラID(6, 6))
+                   ' The palette cell after the last of the two characters writes nothing.
+                   Click(f.picChipWindow, Cell(3, 0))
                    Click(f.picMapWindow, Cell(6, 6))
                    f.picMapWindow.Refresh()
                    Assert.Equal(2, f.iマップキャラID(6, 6))
@@ -131,7 +146,8 @@ Public Class MainWindowJobTests
 
     <Fact>
     Public Sub Open_ReadsTheChosenMapFromMapFolder()
-        Dim lines = {"2", "3", "2"}.Concat(Enumerable.Repeat("0", 24)).Concat({"0", "0", "0", "0", "0", "9"}).Concat(Enumerable.Repeat("0", 6))
+        ' The character ID 3 is past the shipped list of two, so it is kept but not drawn.
+        Dim lines = {"2", "3", "2"}.Concat(Enumerable.Repeat("0", 24)).Concat({"0", "0", "0", "0", "0", "9"}).Concat({"0", "0", "0", "0", "0", "3"})
         RunApp(Sub(f)
                    Dim folder As String = Nothing
                    Answer(Sub(d)
@@ -141,7 +157,7 @@ Public Class MainWindowJobTests
                    f.開くToolStripMenuItem.PerformClick()
                    Assert.Equal("map", folder)
                    Assert.Equal({2, 3, 2}, {f.iChipID, f.iMapDatX, f.iMapDatY})
-                   Assert.Equal(9, f.iEvID(2, 1))
+                   Assert.Equal({9, 3}, {f.iEvID(2, 1), f.iマップキャラID(2, 1)})
                    Assert.EndsWith("small.txt", f.sCurrentFile)
                    f.picMapWindow.Refresh()
                    ' One stroke and one undo give back the map as it was opened.
@@ -196,6 +212,10 @@ Public Class MainWindowJobTests
                    f.iEvID(31, 1) = 4
                    Answer(Reply("40"), Reply("20"))
                    f.マップサイズ変更ToolStripMenuItem.PerformClick()
+                   Assert.Equal({40, 20}, {f.iMapDatX, f.iMapDatY})
+                   ' A height that is no number stops the job before the size changes.
+                   Answer(Reply("50"), Reply("x"))
+                   Assert.Throws(Of FormatException)(Sub() f.マップサイズ変更ToolStripMenuItem.PerformClick())
                    Assert.Equal({40, 20}, {f.iMapDatX, f.iMapDatY})
                    Assert.Equal(New Point(2, 3), f.iMatDat(1, 1))
                    Assert.Equal({4, 0}, {f.iEvID(31, 1), f.iEvID(39, 1)})
