@@ -23,6 +23,7 @@ Public Class Form1
     Public picChipWinTapping, picMapWinTapping As Boolean
     Public selChip, selMap As Point
     Public pntMousePosPrev, pntMousePosFirst As Point
+    Dim pntChipAnchor As Point
     Public iFillMode As Integer = 1
     Public iLayerMode As Integer
     Public iScaleMode As Integer
@@ -75,7 +76,7 @@ Public Class Form1
             Dim ix As Integer = 1
             Dim iy As Integer = 0
             For i1 = 0 To 最大キャラ数 - 1
-                Dim srcRect = New Rectangle(0, 0, キャラ画像ステータス(i1).サイズ.X * fBaseScale - 1, キャラ画像ステータス(i1).サイズ.Y * fBaseScale - 1)
+                Dim srcRect = New Rectangle(0, 0, キャラ画像ステータス(i1).サイズ.X - 1, キャラ画像ステータス(i1).サイズ.Y - 1)
                 Dim dscRect = New Rectangle(ix * (16 * 2), iy * (16 * 2) - picChipWinScroll.Value, 32, 32)
                 e.Graphics.DrawImage(キャラ画像ステータス(i1).画像, dscRect, srcRect, GraphicsUnit.Pixel)
                 ix += 1
@@ -257,15 +258,18 @@ Public Class Form1
         picChipWin_Sel()
         pntMousePosFirst.X = selChip.X
         pntMousePosFirst.Y = selChip.Y
+        pntChipAnchor = pntMousePosFirst
     End Sub
 
     Private Sub picChipWindow_MouseMove(sender As Object, e As MouseEventArgs) Handles picChipWindow.MouseMove
         If picChipWinTapping = True Then
             picChipWin_Sel()
+            pntMousePosFirst = pntChipAnchor
             Dim iTmp As Integer
             ' Keeps pntMousePosFirst as the top-left and selChip as the bottom-right of the
             ' selection, whatever direction the drag goes. The paint and write code rely on this
-            ' and take the size as selChip - pntMousePosFirst.
+            ' and take the size as selChip - pntMousePosFirst. Each move starts again from the
+            ' cell of mouse-down, so a swap in an earlier move does not move that corner.
             If pntMousePosFirst.X > selChip.X Then
                 iTmp = pntMousePosFirst.X
                 pntMousePosFirst.X = selChip.X
