@@ -94,8 +94,8 @@ Public Class Form1
                 e.Graphics.DrawImage(imgTemp(iChipID), dscRect, srcRect, GraphicsUnit.Pixel)
                 e.Graphics.DrawRectangle(penCut, 0, (i1 + 1) * (16 * 16 * 2) - picChipWinScroll.Value, 16 * 8, 1)
             Next
-            penCut.Dispose()
         End If
+        penCut.Dispose()
 
         Dim ix1 As Integer = pntMousePosFirst.X
         Dim iy1 As Integer = pntMousePosFirst.Y
@@ -209,6 +209,7 @@ Public Class Form1
                     End If
                 Next
             Next
+            ia.Dispose()
         End If
         If iLayerMode = 2 Then
             Dim brsh As New SolidBrush(Color.FromArgb(100, 200, 50, 100))
@@ -222,6 +223,7 @@ Public Class Form1
                     End If
                 Next
             Next
+            fnt.Dispose()
         End If
         If iLayerMode = 3 Then
             Dim brsh As New SolidBrush(Color.FromArgb(100, 200, 50, 100))
@@ -251,6 +253,7 @@ Public Class Form1
                 End If
             Next
         Next
+        varFont.Dispose()
     End Sub
 
     Private Sub picChipWindow_MouseDown(sender As Object, e As MouseEventArgs) Handles picChipWindow.MouseDown
@@ -704,6 +707,7 @@ Public Class Form1
         ' The extra bottom row carries the chip set ID in red at x 0.
         sampleImg.SetPixel(0, iMapDatY * 2, Color.FromArgb(iChipID, 0, 0))
         sampleImg.Save(sCurrentFile & ".png", System.Drawing.Imaging.ImageFormat.Png)
+        sampleImg.Dispose()
 
     End Sub
 
@@ -822,6 +826,7 @@ Public Class Form1
                 Next v2
             Next v3
             sampleImg.Save(sCurrentChipDir & v1 & ".txt.png", System.Drawing.Imaging.ImageFormat.Png)
+            sampleImg.Dispose()
         Next v1
     End Sub
 
@@ -937,7 +942,8 @@ Public Class Form1
             Next v3
             sr.Close()
             ' Sets 0 to iChipMax - 1 each need both a .txt and a .png with the same numbered
-            ' prefix.
+            ' prefix. The image loaded before is released, and with it its file.
+            If imgTemp(v1) IsNot Nothing Then imgTemp(v1).Dispose()
             imgTemp(v1) = Image.FromFile(sCurrentChipDir & v1 & ".png")
         Next v1
         statusLabel.Text = "ファイル読み込みが完了しました。"
