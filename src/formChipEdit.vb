@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic.ApplicationServices
 
 ''' <summary>
 ''' Edits the 16×16 flag values of tile set Form1.iChipID directly in Form1.iChipDat; closing
-''' without saving restores them from the snapshot taken at load.
+''' without saving restores the set open at load from the snapshot taken then.
 ''' </summary>
 Public Class formChipEdit
 
@@ -19,6 +19,7 @@ Public Class formChipEdit
         txtChipID.Maximum = Form1.iChipMax - 1
         txtChipID.Value = Form1.iChipID
         txtChipDat_setVal()
+        rdb_setChecked()
 
         ' The write below increments first, so the load snapshot lands in slot 1 (slot 0 if
         ' iRetryBuffMax is 1), the same slot Read_iChipDatBuff(0) reads back on discard.
@@ -42,7 +43,8 @@ Public Class formChipEdit
                 If msgbtn = MsgBoxResult.No Then
                     e.Cancel = True
                 Else
-                    ' Step 0 rereads the load snapshot, undoing every edit made since opening.
+                    ' Step 0 rereads the load snapshot, undoing every edit made since opening to
+                    ' the set that was open then.
                     Read_iChipDatBuff(0)
                 End If
             End If
@@ -117,10 +119,10 @@ Public Class formChipEdit
         Dim TapY As Integer = pLoc2.Y
 
         Dim sepWidth As Single = 16 * 1.5
-        ' Integer assignment rounds, ties to even; e.g. TapX 52 gives 36 / 24 = 1.5, which becomes
-        ' 2.
-        selChip.X = (TapX - 16) / sepWidth
-        selChip.Y = (TapY - 16) / sepWidth
+        ' Int rounds down, so every pixel of a 24 px tile gives that tile; e.g. TapX 52 gives
+        ' 52 / 24 = 2.17, which becomes 2.
+        selChip.X = Int(TapX / sepWidth)
+        selChip.Y = Int(TapY / sepWidth)
 
         ' While the button is held, moves can report points outside the box; clamping keeps the
         ' indexes within 0..15.
@@ -280,7 +282,11 @@ Public Class formChipEdit
 
     ' button control
     Public iCurrentRetryBuff As Integer
+    ' The set whose values the snapshots hold, read back into that set even after the number
+    ' box has picked another.
+    Dim iBuffChipID As Integer
     Private Sub write_iChipDatBuff()
+        iBuffChipID = Form1.iChipID
 
         iCurrentRetryBuff += 1
         ' Ring index runs 0 to iRetryBuffMax - 1.
@@ -308,7 +314,7 @@ Public Class formChipEdit
         Dim i, ii As Integer
         For ii = 0 To 15
             For i = 0 To 15
-                Form1.iChipDat(Form1.iChipID, i, ii) = Form1.iChipDatBuff(iCurrentRetryBuff, i, ii)
+                Form1.iChipDat(iBuffChipID, i, ii) = Form1.iChipDatBuff(iCurrentRetryBuff, i, ii)
             Next
         Next
 
@@ -327,6 +333,8 @@ Public Class formChipEdit
         ' Value is a Decimal with no fraction, since DecimalPlaces is 0, so parsing its text
         ' yields the ID.
         Form1.iChipID = Integer.Parse(txtChipID.Value)
+        txtChipDat_setVal()
+        rdb_setChecked()
         Me.picChipWindow.Invalidate()
         Form1.picMapWindow.Invalidate()
         Form1.picChipWindow.Invalidate()

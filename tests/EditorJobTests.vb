@@ -9,8 +9,12 @@ Public Class EditorJobTests
         RunApp(Sub(f)
                    Answer(Sub(d)
                               Dim ed = CType(d, formChipEdit)
+                              ' The bit buttons show the selected tile of the set in the number box.
+                              Assert.True(ed.rdb0_1.Checked)
                               ed.txtChipID.Value = 1
                               Assert.Equal(1, f.iChipID)
+                              Assert.Equal("0", ed.txtChipDat.Text)
+                              Assert.True(ed.rdb0_0.Checked)
                               Click(ed.picChipWindow, New Point(2 * 24 + 16, 1 * 24 + 16))
                               ed.rdb0_1.PerformClick()
                               ed.rdb2_1.PerformClick()
@@ -21,18 +25,21 @@ Public Class EditorJobTests
                    Assert.Equal("5", File.ReadAllLines("chip/chip1.txt")(1 * 16 + 2))
                    Assert.True(File.Exists("chip/chip1.txt.png"))
                    Assert.True(File.Exists("chip/chip3.txt.png"))
-                   ' Closing with the window's X and answering Yes drops the edits.
+                   ' Closing with the window's X and answering Yes drops the edits, into the set
+                   ' they were made in, though the number box has moved on to another.
                    Answer(Sub(d)
                               Dim ed = CType(d, formChipEdit)
                               Click(ed.picChipWindow, New Point(2 * 24 + 16, 1 * 24 + 16))
                               ed.rdb0_0.PerformClick()
                               Assert.Equal(4, f.iChipDat(1, 2, 1))
+                              ed.txtChipID.Value = 2
                               ed.Close()
                           End Sub,
                           Press(DialogResult.Yes))
                    f.チップセット編集ToolStripMenuItem.PerformClick()
-                   Assert.Equal(5, f.iChipDat(1, 2, 1))
-               End Sub)
+                   Assert.Equal({5, 0}, {f.iChipDat(1, 2, 1), f.iChipDat(2, 2, 1)})
+               End Sub,
+               Sub() File.WriteAllLines("chip/chip0.txt", {"1"}.Concat(Enumerable.Repeat("0", 255))))
     End Sub
 
     <Fact>
