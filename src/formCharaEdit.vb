@@ -91,8 +91,15 @@ Public Class formCharaEdit
         Call fixキャラ画像サイズ()
     End Sub
     Private Sub fixキャラ画像サイズ()
-        ' Integer.Parse throws on text that is empty or not numeric. Any fields already assigned
-        ' above the failing one stay changed.
+        ' Every number field is checked first, so text that is empty or not numeric stores
+        ' nothing and leaves no record half updated.
+        Dim iTmp As Integer
+        For Each txt In {GDI_ID, txtCharaWidth, txtCharaHeight, cx, cy, iHitOffsetW, iHitOffsetH, AI, HP, iEnemDeadAmin}
+            If Not Integer.TryParse(txt.Text, iTmp) Then
+                MsgBox("数値を入力してください。")
+                Exit Sub
+            End If
+        Next
         Form1.キャラ画像ステータス(ListBox1.SelectedIndex).GDI_ID = Integer.Parse(GDI_ID.Text)
         Form1.キャラ画像ステータス(ListBox1.SelectedIndex).サイズ.X = Integer.Parse(txtCharaWidth.Text)
         Form1.キャラ画像ステータス(ListBox1.SelectedIndex).サイズ.Y = Integer.Parse(txtCharaHeight.Text)

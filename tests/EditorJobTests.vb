@@ -52,6 +52,12 @@ Public Class EditorJobTests
                               ed.iHitOffsetW.Text = "4"
                               ed.txtCharaWidth.Text = "40"
                               ed.bRideOK.Checked = True
+                              ' A field that holds no number stores none of the fields.
+                              ed.iEnemDeadAmin.Text = ""
+                              Answer(Press(DialogResult.OK))
+                              ed.Button1.PerformClick()
+                              Assert.Equal(0, f.キャラ画像ステータス(1).MHP)
+                              ed.iEnemDeadAmin.Text = "0"
                               ed.Button1.PerformClick()
                               ed.PictureBox1.Refresh()
                               ed.PictureBox2.Refresh()
