@@ -855,9 +855,6 @@ Public Class Form1
 
     Private Sub LoadMapData()
         Dim sTemp As String
-        Dim sSplits() As String
-        Dim sSplitWaru As String
-        Dim x As Integer
         statusLabel.Text = "ファイルを読み込み中・・・"
 
         Dim sr As System.IO.StreamReader
@@ -886,7 +883,6 @@ Public Class Form1
             ' Sizes the arrays before any cell is read. This also clears the undo history, and the
             ' map as read becomes its first snapshot below.
             Call fixBuffSize()
-            sSplitWaru = ","
             For v2 = 0 To iMapDatY - 1
                 For v1 = 0 To iMapDatX - 1
                     sTemp = sr.ReadLine
@@ -924,16 +920,12 @@ Public Class Form1
 
     Public Sub LoadChipData(sFileName)
         Dim sTemp As String
-        Dim sSplits() As String
-        Dim sSplitWaru As String
-        Dim x As Integer
         statusLabel.Text = "ファイルを読み込み中・・・"
 
         Dim sr As System.IO.StreamReader
         For v1 = 0 To iChipMax - 1
             sCurrentChipDir = sFileName
             sr = New System.IO.StreamReader(sCurrentChipDir & v1 & ".txt", System.Text.Encoding.GetEncoding("UTF-8"))
-            sSplitWaru = ","
             For v3 = 0 To 15
                 For v2 = 0 To 15
                     sTemp = sr.ReadLine
