@@ -30,7 +30,7 @@ Partial Class formChipEdit
         Me.rdb0_0 = New System.Windows.Forms.RadioButton()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.rdb1_1 = New System.Windows.Forms.RadioButton()
-        Me.rdbF1_0 = New System.Windows.Forms.RadioButton()
+        Me.rdb1_0 = New System.Windows.Forms.RadioButton()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.rdb2_1 = New System.Windows.Forms.RadioButton()
         Me.rdb2_0 = New System.Windows.Forms.RadioButton()
@@ -128,7 +128,7 @@ Partial Class formChipEdit
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.rdb1_1)
-        Me.Panel2.Controls.Add(Me.rdbF1_0)
+        Me.Panel2.Controls.Add(Me.rdb1_0)
         Me.Panel2.Location = New System.Drawing.Point(396, 125)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(291, 25)
@@ -144,17 +144,17 @@ Partial Class formChipEdit
         Me.rdb1_1.Text = "1_1"
         Me.rdb1_1.UseVisualStyleBackColor = True
         '
-        'rdbF1_0
+        'rdb1_0
         '
-        Me.rdbF1_0.AutoSize = True
-        Me.rdbF1_0.Checked = True
-        Me.rdbF1_0.Location = New System.Drawing.Point(12, 3)
-        Me.rdbF1_0.Name = "rdbF1_0"
-        Me.rdbF1_0.Size = New System.Drawing.Size(42, 19)
-        Me.rdbF1_0.TabIndex = 0
-        Me.rdbF1_0.TabStop = True
-        Me.rdbF1_0.Text = "1_0"
-        Me.rdbF1_0.UseVisualStyleBackColor = True
+        Me.rdb1_0.AutoSize = True
+        Me.rdb1_0.Checked = True
+        Me.rdb1_0.Location = New System.Drawing.Point(12, 3)
+        Me.rdb1_0.Name = "rdb1_0"
+        Me.rdb1_0.Size = New System.Drawing.Size(42, 19)
+        Me.rdb1_0.TabIndex = 0
+        Me.rdb1_0.TabStop = True
+        Me.rdb1_0.Text = "1_0"
+        Me.rdb1_0.UseVisualStyleBackColor = True
         '
         'Panel3
         '
@@ -467,7 +467,7 @@ Partial Class formChipEdit
     Friend WithEvents RadioButton13 As RadioButton
     Friend WithEvents RadioButton14 As RadioButton
     Friend WithEvents rdb1_1 As RadioButton
-    Friend WithEvents rdbF1_0 As RadioButton
+    Friend WithEvents rdb1_0 As RadioButton
     Friend WithEvents rdb2_1 As RadioButton
     Friend WithEvents rdb2_0 As RadioButton
     Friend WithEvents rdb3_1 As RadioButton

@@ -163,7 +163,7 @@ Public Class formChipEdit
         If (i And 2) Then
             rdb1_1.Checked = True
         Else
-            rdbF1_0.Checked = True
+            rdb1_0.Checked = True
         End If
 
         If (i And 4) Then
@@ -232,7 +232,7 @@ Public Class formChipEdit
     Private Sub rdbToho1_Click(sender As Object, e As EventArgs) Handles rdb0_1.Click
         fixTxtChipDat()
     End Sub
-    Private Sub rdbFune0_Click(sender As Object, e As EventArgs) Handles rdbF1_0.Click
+    Private Sub rdbFune0_Click(sender As Object, e As EventArgs) Handles rdb1_0.Click
         fixTxtChipDat()
     End Sub
 
