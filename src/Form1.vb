@@ -143,7 +143,7 @@ Public Class Form1
         picChipWinScroll.Maximum = (16 * 2) * (16 * 4) - picChipWindow.Height + 16
         ' Needs imgTemp(0), so it runs after LoadChipData. The sheet is 16 tiles across, so a 1024
         ' px wide sheet gives 4, and each tile is 64 source pixels.
-        fBaseScale = imgTemp(0).Width / 16 / 16
+        fBaseScale = imgTemp(0).Width / CHIPDATMAX_X / CHIP_SIZE
         fixBuffSize()
         ' The colour of the top-left pixel becomes transparent. imgTrans always comes from
         ' chip0.png, whichever chip set is selected.
@@ -156,15 +156,15 @@ Public Class Form1
     Private Sub picMapWindow_Paint(sender As Object, e As PaintEventArgs) Handles picMapWindow.Paint
         Dim x As Integer
         Dim y As Integer
-        Dim dw As Integer = 16 * fMapScale
-        Dim dh As Integer = 16 * fMapScale
+        Dim dw As Integer = CHIP_SIZE * fMapScale
+        Dim dh As Integer = CHIP_SIZE * fMapScale
         For v1 = 0 To iMapDatY - 1
             For v2 = 0 To iMapDatX - 1
                 x = v2 * dw - picMapWinScroll_H.Value
                 y = v1 * dh - picMapWinScroll_V.Value
                 ' Skips cells that lie entirely outside the visible window.
                 If (((x + dw) < 0) Or (x > picMapWindow.Width Or (y + dh) < 0)) Or (y > picMapWindow.Height) Then Continue For
-                Dim srcRect = New Rectangle(iMatDat(v2, v1).X * 16 * fBaseScale, iMatDat(v2, v1).Y * 16 * fBaseScale, 16 * fBaseScale - 1, 16 * fBaseScale - 1)
+                Dim srcRect = New Rectangle(iMatDat(v2, v1).X * CHIP_SIZE * fBaseScale, iMatDat(v2, v1).Y * CHIP_SIZE * fBaseScale, CHIP_SIZE * fBaseScale - 1, CHIP_SIZE * fBaseScale - 1)
                 Dim dscRect = New Rectangle(x, y, dw, dh)
                 e.Graphics.DrawImage(imgTemp(iChipID), dscRect, srcRect, GraphicsUnit.Pixel)
             Next
@@ -180,7 +180,7 @@ Public Class Form1
                     If (((x + dw) < 0) Or (x > picMapWindow.Width Or (y + dh) < 0)) Or (y > picMapWindow.Height) Then Continue For
                     ' An upper-layer value of (0,0) counts as empty and is not drawn.
                     If (iMatDat_U(v2, v1).X <> 0) Or (iMatDat_U(v2, v1).Y <> 0) Then
-                        Dim srcRect = New Rectangle(iMatDat_U(v2, v1).X * 16 * fBaseScale, iMatDat_U(v2, v1).Y * 16 * fBaseScale, 16 * fBaseScale - 1, 16 * fBaseScale - 1)
+                        Dim srcRect = New Rectangle(iMatDat_U(v2, v1).X * CHIP_SIZE * fBaseScale, iMatDat_U(v2, v1).Y * CHIP_SIZE * fBaseScale, CHIP_SIZE * fBaseScale - 1, CHIP_SIZE * fBaseScale - 1)
                         Dim dscRect = New Rectangle(x, y, dw, dh)
                         e.Graphics.DrawImage(imgTrans, dscRect, srcRect, GraphicsUnit.Pixel)
                     End If
@@ -203,7 +203,7 @@ Public Class Form1
                     y = v1 * dh - picMapWinScroll_V.Value
                     If (((x + dw) < 0) Or (x > picMapWindow.Width Or (y + dh) < 0)) Or (y > picMapWindow.Height) Then Continue For
                     If (iMatDat_U(v2, v1).X <> 0) Or (iMatDat_U(v2, v1).Y <> 0) Then
-                        Dim srcRect = New Rectangle(iMatDat_U(v2, v1).X * 16 * fBaseScale, iMatDat_U(v2, v1).Y * 16 * fBaseScale, 16 * fBaseScale - 1, 16 * fBaseScale - 1)
+                        Dim srcRect = New Rectangle(iMatDat_U(v2, v1).X * CHIP_SIZE * fBaseScale, iMatDat_U(v2, v1).Y * CHIP_SIZE * fBaseScale, CHIP_SIZE * fBaseScale - 1, CHIP_SIZE * fBaseScale - 1)
                         Dim dscRect = New Rectangle(x, y, dw, dh)
                         e.Graphics.DrawImage(imgTrans, dscRect, srcRect.Left, srcRect.Top, srcRect.Right - srcRect.Left, srcRect.Bottom - srcRect.Top, GraphicsUnit.Pixel, ia)
                     End If
@@ -232,8 +232,8 @@ Public Class Form1
         End If
         'エネミー表示
         Dim varListIndex As Integer
-        dw = 16 * fMapScale
-        dh = 16 * fMapScale
+        dw = CHIP_SIZE * fMapScale
+        dh = CHIP_SIZE * fMapScale
         Dim varFont = New Font("MS UI Gothic", 10 * fMapScale)
         For v1 = 0 To iMapDatY - 1
             For v2 = 0 To iMapDatX - 1
@@ -416,10 +416,10 @@ Public Class Form1
         ' Same half-tile offset as the palette, so rounding gives the cell under the cursor.
         ' Example at fMapScale 2 (32 px cells): x 40 gives 0.75, which becomes cell 1. The result
         ' is then clamped onto the map.
-        Dim iTmpX As Integer = Position1.X + picMapWinScroll_H.Value - 16 * fMapScale / 2
-        Dim iTmpY As Integer = Position1.Y + picMapWinScroll_V.Value - 16 * fMapScale / 2
-        selMap.X = (iTmpX / (16 * fMapScale))
-        selMap.Y = (iTmpY / (16 * fMapScale))
+        Dim iTmpX As Integer = Position1.X + picMapWinScroll_H.Value - CHIP_SIZE * fMapScale / 2
+        Dim iTmpY As Integer = Position1.Y + picMapWinScroll_V.Value - CHIP_SIZE * fMapScale / 2
+        selMap.X = (iTmpX / (CHIP_SIZE * fMapScale))
+        selMap.Y = (iTmpY / (CHIP_SIZE * fMapScale))
         If selMap.X < 0 Then
             selMap.X = 0
         Else
@@ -691,7 +691,7 @@ Public Class Form1
                 ' The three-argument FromArgb sets red, green and blue with alpha 255. Red is the
                 ' event ID, green is the upper tile and blue is the ground tile, each as Y*16+X.
                 ' Example: tile (3,2) is 35. Any value outside 0 to 255 makes FromArgb throw.
-                Dim newC As Color = Color.FromArgb(iEvID(v1, v2), (iMatDat_U(v1, v2).Y * 16 + iMatDat_U(v1, v2).X), (iMatDat(v1, v2).Y * 16 + iMatDat(v1, v2).X))
+                Dim newC As Color = Color.FromArgb(iEvID(v1, v2), (iMatDat_U(v1, v2).Y * CHIPDATMAX_X + iMatDat_U(v1, v2).X), (iMatDat(v1, v2).Y * CHIPDATMAX_X + iMatDat(v1, v2).X))
                 sampleImg.SetPixel(v1, v2, newC)
             Next v1
         Next v2
@@ -804,8 +804,8 @@ Public Class Form1
             ' Each set is written as 256 lines, x inner and y outer, indexed (set, x, y).
             ' LoadChipData reads it in the same order.
             Dim sw As New System.IO.StreamWriter(sCurrentChipDir & v1 & ".txt", False, System.Text.Encoding.GetEncoding("UTF-8"))
-            For v3 = 0 To 15
-                For v2 = 0 To 15
+            For v3 = 0 To CHIPDATMAX_Y - 1
+                For v2 = 0 To CHIPDATMAX_X - 1
                     sw.Write(iChipDat(v1, v2, v3) & vbCrLf)
                 Next v2
             Next v3
@@ -816,9 +816,9 @@ Public Class Form1
     Sub saveChipData_BMP()
         Dim sampleImg As Bitmap
         For v1 = 0 To iChipMax - 1
-            sampleImg = New Bitmap(16, 16)
-            For v3 = 0 To 15
-                For v2 = 0 To 15
+            sampleImg = New Bitmap(CHIPDATMAX_X, CHIPDATMAX_Y)
+            For v3 = 0 To CHIPDATMAX_Y - 1
+                For v2 = 0 To CHIPDATMAX_X - 1
                     ' Green holds bits 8 to 15 and blue the low byte, so higher bits are not
                     ' stored.
                     Dim newC As Color = Color.FromArgb(0, ((iChipDat(v1, v2, v3) >> 8) And 255), (iChipDat(v1, v2, v3) And 255))
@@ -847,9 +847,9 @@ Public Class Form1
     Private Sub fixScrollBarSize()
         ' The range is in pixels: the map size at the current zoom plus a 16 px margin, minus the
         ' visible size. Example: 64 cells at scale 2 gives 2048+16-1104 = 960.
-        picMapWinScroll_H.Maximum = ((16 * fMapScale) * iMapDatX) + 16 - picMapWindow.Width
+        picMapWinScroll_H.Maximum = ((CHIP_SIZE * fMapScale) * iMapDatX) + 16 - picMapWindow.Width
         picMapWinScroll_H.Minimum = 0
-        picMapWinScroll_V.Maximum = ((16 * fMapScale) * iMapDatY) + 16 - picMapWindow.Height
+        picMapWinScroll_V.Maximum = ((CHIP_SIZE * fMapScale) * iMapDatY) + 16 - picMapWindow.Height
         picMapWinScroll_V.Minimum = 0
     End Sub
 
@@ -926,8 +926,8 @@ Public Class Form1
         For v1 = 0 To iChipMax - 1
             sCurrentChipDir = sFileName
             sr = New System.IO.StreamReader(sCurrentChipDir & v1 & ".txt", System.Text.Encoding.GetEncoding("UTF-8"))
-            For v3 = 0 To 15
-                For v2 = 0 To 15
+            For v3 = 0 To CHIPDATMAX_Y - 1
+                For v2 = 0 To CHIPDATMAX_X - 1
                     sTemp = sr.ReadLine
                     iChipDat(v1, v2, v3) = Integer.Parse(sTemp)
                 Next v2

@@ -58,8 +58,8 @@ Public Class formChipEdit
 
 
         ' 16 tiles of 16 px; at 1.5× this is 384, the picture box size.
-        Dim wid As Integer = 256
-        Dim hei As Integer = 256
+        Dim wid As Integer = Form1.CHIPDATMAX_X * CHIP_SIZE
+        Dim hei As Integer = Form1.CHIPDATMAX_Y * CHIP_SIZE
 
         Dim rBase As Rectangle = New Rectangle(0, 0,
                                                wid * Form1.fBaseScale - 1,
@@ -118,7 +118,7 @@ Public Class formChipEdit
         Dim TapX As Integer = pLoc2.X
         Dim TapY As Integer = pLoc2.Y
 
-        Dim sepWidth As Single = 16 * 1.5
+        Dim sepWidth As Single = CHIP_SIZE * fRenderScale
         ' Int rounds down, so every pixel of a 24 px tile gives that tile; e.g. TapX 52 gives
         ' 52 / 24 = 2.17, which becomes 2.
         selChip.X = Int(TapX / sepWidth)
@@ -128,14 +128,14 @@ Public Class formChipEdit
         ' indexes within 0..15.
         If selChip.X < 0 Then
             selChip.X = 0
-        ElseIf selChip.X > 15 Then
-            selChip.X = 15
+        ElseIf selChip.X > Form1.CHIPDATMAX_X - 1 Then
+            selChip.X = Form1.CHIPDATMAX_X - 1
         End If
 
         If selChip.Y < 0 Then
             selChip.Y = 0
-        ElseIf selChip.Y > 15 Then
-            selChip.Y = 15
+        ElseIf selChip.Y > Form1.CHIPDATMAX_Y - 1 Then
+            selChip.Y = Form1.CHIPDATMAX_Y - 1
         End If
         picChipWindow.Invalidate()
         txtChipDat_setVal()
@@ -295,8 +295,8 @@ Public Class formChipEdit
         End If
 
         Dim i, ii As Integer
-        For ii = 0 To 15
-            For i = 0 To 15
+        For ii = 0 To Form1.CHIPDATMAX_Y - 1
+            For i = 0 To Form1.CHIPDATMAX_X - 1
                 Form1.iChipDatBuff(iCurrentRetryBuff, i, ii) = Form1.iChipDat(Form1.iChipID, i, ii)
             Next
         Next
@@ -312,8 +312,8 @@ Public Class formChipEdit
         End If
 
         Dim i, ii As Integer
-        For ii = 0 To 15
-            For i = 0 To 15
+        For ii = 0 To Form1.CHIPDATMAX_Y - 1
+            For i = 0 To Form1.CHIPDATMAX_X - 1
                 Form1.iChipDat(iBuffChipID, i, ii) = Form1.iChipDatBuff(iCurrentRetryBuff, i, ii)
             Next
         Next
