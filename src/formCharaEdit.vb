@@ -73,15 +73,14 @@ Public Class formCharaEdit
         Dim ky As Integer = 0
         Dim c1 As Pen = New Pen(Color.Orange, 2)
         Dim c2 As Pen = New Pen(Color.Green, 2)
-        Dim w0 As Integer = CInt(Form1.キャラ画像ステータス(n).iHitOffsetW * dx)
-        Dim h0 As Integer = CInt(Form1.キャラ画像ステータス(n).iHitOffsetH * dx)
-        ' Here w0/h0 hold the position and x0/y0 hold the size. The hit box is inset by the offset
-        ' on every side. For example, a 32x32 frame with offsets 4,4 at dx 2 is drawn at (8,8)
-        ' with size 48x48.
-        Dim x0 As Integer = (Form1.キャラ画像ステータス(n).サイズ.X * dx) - (Form1.キャラ画像ステータス(n).iHitOffsetW * dx * 2)
-        Dim y0 As Integer = (Form1.キャラ画像ステータス(n).サイズ.Y * dx) - (Form1.キャラ画像ステータス(n).iHitOffsetH * dx * 2)
-        e.Graphics.DrawRectangle(c1, w0, h0, x0, y0)
-        e.Graphics.DrawRectangle(c2, w0 + 2, h0 + 2, x0, y0)
+        Dim x0 As Integer = Form1.キャラ画像ステータス(n).iHitOffsetW * dx
+        Dim y0 As Integer = Form1.キャラ画像ステータス(n).iHitOffsetH * dx
+        ' The hit box is inset by the offset on every side. For example, a 32x32 frame with
+        ' offsets 4,4 at dx 2 is drawn at (8,8) with size 48x48.
+        Dim w0 As Integer = (Form1.キャラ画像ステータス(n).サイズ.X * dx) - (Form1.キャラ画像ステータス(n).iHitOffsetW * dx * 2)
+        Dim h0 As Integer = (Form1.キャラ画像ステータス(n).サイズ.Y * dx) - (Form1.キャラ画像ステータス(n).iHitOffsetH * dx * 2)
+        e.Graphics.DrawRectangle(c1, x0, y0, w0, h0)
+        e.Graphics.DrawRectangle(c2, x0 + 2, y0 + 2, w0, h0)
         c1.Dispose()
         c2.Dispose()
     End Sub
