@@ -330,9 +330,7 @@ Public Class formChipEdit
     End Sub
 
     Private Sub txtChipID_ValueChanged(sender As Object, e As EventArgs) Handles txtChipID.ValueChanged
-        ' Value is a Decimal with no fraction, since DecimalPlaces is 0, so parsing its text
-        ' yields the ID.
-        Form1.iChipID = Integer.Parse(txtChipID.Value)
+        Form1.iChipID = txtChipID.Value
         txtChipDat_setVal()
         rdb_setChecked()
         Me.picChipWindow.Invalidate()
