@@ -1,6 +1,6 @@
 ''' <summary>
-''' Jobs 15 to 18 of shared/JOBS.md: the chip set editor and the character editor, opened from the
-''' main window's menus as modal dialogs.
+''' The chip set editor and the character editor, opened from the main window's menus as modal
+''' dialogs.
 ''' </summary>
 Public Class EditorJobTests
 

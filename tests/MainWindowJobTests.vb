@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1 to 14 of shared/JOBS.md: the main window, driven through its menus, buttons and mouse.
+''' The main window, driven through its menus, buttons and mouse.
 ''' </summary>
 Public Class MainWindowJobTests
 
